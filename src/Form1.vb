@@ -73,67 +73,78 @@ Public Class Form1
 
     'start copying procedure
     Public Sub StartCopy()
+        ' This runs on the thread startThread starts. The checks, the new folder and every change to
+        ' a control are handed to the form's own thread with Invoke; only the copying stays here.
+        Dim NewTar As String = Nothing
+        Dim files() As String = Nothing
         Try
-            If txtNewDir.Text = "" Then
-                lblStatus.Text = "Please choose a new directory to copy to"
-                txtNewDir.BackColor = Color.Yellow
-                Exit Sub
-            ElseIf txtNewDir.Text <> "" Then
-                lblStatus.Text = "Copying"
-            End If
-            Dim srcFolder As String = lblsrc.Text
-            If Not Directory.Exists(srcFolder) Then
-                MessageBox.Show("That source direcory does not exist.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information) 'give a message if it does not
-                Exit Sub
-            End If
-            ' this checks to see if the destination direcory given exists
-            Dim tarFolder As String = lbldest.Text
-            If Not Directory.Exists(tarFolder) Then
-                MessageBox.Show("That destination direcory does not exist.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Exit Sub
-            End If
-            ' Example: destination "D:\Pics" and name "Trip" give "D:\Pics\Trip".
-            Dim NewTar As String = lbldest.Text & "\" & txtNewDir.Text 'what is the new direcory tp copy to
-            ' this strips all the picture files out of the direcory (only jpg right now)
+            Invoke(New MethodInvoker(Sub()
+                If txtNewDir.Text = "" Then
+                    lblStatus.Text = "Please choose a new directory to copy to"
+                    txtNewDir.BackColor = Color.Yellow
+                    Exit Sub
+                ElseIf txtNewDir.Text <> "" Then
+                    lblStatus.Text = "Copying"
+                End If
+                Dim srcFolder As String = lblsrc.Text
+                If Not Directory.Exists(srcFolder) Then
+                    MessageBox.Show("That source direcory does not exist.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information) 'give a message if it does not
+                    Exit Sub
+                End If
+                ' this checks to see if the destination direcory given exists
+                Dim tarFolder As String = lbldest.Text
+                If Not Directory.Exists(tarFolder) Then
+                    MessageBox.Show("That destination direcory does not exist.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Exit Sub
+                End If
+                ' Example: destination "D:\Pics" and name "Trip" give "D:\Pics\Trip".
+                NewTar = lbldest.Text & "\" & txtNewDir.Text 'what is the new direcory tp copy to
+                'This checks to see if the direcory already exists. Pointless to continue if so
+                If Directory.Exists(NewTar) Then
+                    MessageBox.Show("That direcory exists already.", "Direcory Exists", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                    Exit Sub
+                Else 'make new copy direcory
+                    ' CreateDirectory also creates intermediate folders, so a name containing "\"
+                    ' makes nested folders.
+                    Dim objDirInfo As DirectoryInfo = Directory.CreateDirectory(NewTar)
+                End If
+                ' this strips all the picture files out of the direcory (only jpg right now)
+                files = Directory.GetFiles(srcFolder, filetypes)
+
+                'Progress bar
+                ProgressBar1.Value = 0
+                ' ProgCount lists the source again with the same pattern, so this matches files.Length
+                ' while the folder is unchanged between the two listings.
+                ProgressBar1.Maximum = ProgCount() 'sets the progress bar max to the # of files
+            End Sub))
+            ' A check that fails ends the lines above before the files are listed.
+            If files Is Nothing Then Exit Sub
             Dim singleFile As String
-            Dim files() As String = Directory.GetFiles(srcFolder, filetypes)
             ' Held as a String; VB converts it to a number on each addition.
             Dim filecount As String = 0 'count num
 
-            'This checks to see if the direcory already exists. Pointless to continue if so
-            If Directory.Exists(NewTar) Then
-                MessageBox.Show("That direcory exists already.", "Direcory Exists", MessageBoxButtons.OK, MessageBoxIcon.Information)
-                Exit Sub
-            Else 'make new copy direcory
-                ' CreateDirectory also creates intermediate folders, so a name containing "\"
-                ' makes nested folders.
-                Dim objDirInfo As DirectoryInfo = Directory.CreateDirectory(NewTar)
-            End If
-
-            'Progress bar
-            ProgressBar1.Value = 0
-            ' ProgCount lists the source again with the same pattern, so this matches files.Length
-            ' while the folder is unchanged between the two listings.
-            ProgressBar1.Maximum = ProgCount() 'sets the progress bar max to the # of files
-
             'loops through each item in the direecory, copying each item
             For Each singleFile In files
-                ' The bar advances before each copy, so it shows the file being copied.
-                ProgressBar1.Value += 1
                 Dim fname As String = System.IO.Path.GetFileName(singleFile)
+                Invoke(New MethodInvoker(Sub()
+                    ' The bar advances before each copy, so it shows the file being copied.
+                    ProgressBar1.Value += 1
+                    lblStatus.Text = "copying " & fname 'show the user the current file
+                End Sub))
                 Dim newFileName As String = NewTar & "\" & fname
-                lblStatus.Text = "copying " & fname 'show the user the current file
                 File.Copy(singleFile, newFileName)
                 filecount = filecount + 1 'add one to filecount var
             Next
-            lblStatus.Text = "Copied " & filecount & " file(s)"
-            ' Show files on the top screen
-            ShowFiles(NewTar, lstDest, lblDestCount)
+            Invoke(New MethodInvoker(Sub()
+                lblStatus.Text = "Copied " & filecount & " file(s)"
+                ' Show files on the top screen
+                ShowFiles(NewTar, lstDest, lblDestCount)
+            End Sub))
         Catch ex As Exception
             ' Any failure ends here with a generic message; the new folder and the files copied so
             ' far are left in place, so running again with the same name stops at the exists
             ' check.
-            MessageBox.Show("Error", "Error", MessageBoxButtons.OK)
+            Invoke(New MethodInvoker(Sub() MessageBox.Show("Error", "Error", MessageBoxButtons.OK)))
         End Try
     End Sub
 

@@ -54,6 +54,16 @@ Public Class Form1Tests
         Return titles
     End Function
 
+    ' Lets the form's messages run until done() holds, for work another thread hands to it.
+    Function WaitFor(ByVal done As Func(Of Boolean)) As Boolean
+        Dim giveUp As Date = Date.Now.AddSeconds(10)
+        Do Until done() OrElse Date.Now > giveUp
+            Application.DoEvents()
+            Threading.Thread.Sleep(10)
+        Loop
+        Return done()
+    End Function
+
     Sub ClickLink(ByVal link As LinkLabel)
         GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
             .Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
@@ -113,6 +123,51 @@ Public Class Form1Tests
         form.btnUseDate.PerformClick()
         Assert.Equal(today, form.txtNewDir.Text)
         Assert.Equal({"x.jpg"}, Items(form.lstDest))
+    End Sub
+
+    <Fact>
+    Public Sub StartCopyCopiesOnlyJpgFilesIntoTheNamedFolder()
+        Save(src, dest)
+        form.Show()
+        form.txtNewDir.Text = "Trip"
+        form.btnStartCopy.PerformClick()
+        Assert.True(WaitFor(Function() form.lblStatus.Text = "Copied 2 file(s)"))
+        Assert.Equal({"a.jpg", "b.jpg"}, Directory.GetFiles(Path.Combine(dest, "Trip")).Select(AddressOf Path.GetFileName).OrderBy(Function(n) n))
+        Assert.Equal(2, form.ProgressBar1.Maximum)
+        Assert.Equal(2, form.ProgressBar1.Value)
+        Assert.Equal(2, form.lstDest.Items.Count)
+        Assert.Equal("2 files", form.lblDestCount.Text)
+    End Sub
+
+    <Fact>
+    Public Sub StartCopyStopsAtEachCheckWithNothingCopied()
+        Save(src, dest)
+        form.Show()
+        form.btnStartCopy.PerformClick()
+        Assert.True(WaitFor(Function() form.lblStatus.Text = "Please choose a new directory to copy to"))
+        Assert.Equal(Drawing.Color.Yellow, form.txtNewDir.BackColor)
+        form.txtNewDir.Text = "Trip"
+        Assert.Equal(Drawing.Color.White, form.txtNewDir.BackColor)
+
+        Dim titles = Answer(DialogResult.OK)
+        form.lblsrc.Text = Path.Combine(root, "missing")
+        form.btnStartCopy.PerformClick()
+        Assert.True(WaitFor(Function() titles.Count = 1))
+        titles = Answer(DialogResult.OK)
+        form.lblsrc.Text = src
+        form.lbldest.Text = Path.Combine(root, "missing")
+        form.btnStartCopy.PerformClick()
+        Assert.True(WaitFor(Function() titles.Count = 1))
+        Assert.False(Directory.Exists(Path.Combine(dest, "Trip")))
+        Assert.False(Directory.Exists(Path.Combine(root, "missing")))
+
+        Directory.CreateDirectory(Path.Combine(dest, "Trip"))
+        titles = Answer(DialogResult.OK)
+        form.lbldest.Text = dest
+        form.btnStartCopy.PerformClick()
+        Assert.True(WaitFor(Function() titles.Count = 1))
+        Assert.Equal("Direcory Exists", titles(0))
+        Assert.Empty(Directory.GetFiles(Path.Combine(dest, "Trip")))
     End Sub
 
     <Fact>
