@@ -239,19 +239,19 @@ Public Class Form1
 
     'view dest folder
     Private Sub lnkViewDest_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkViewDest.LinkClicked
-        Dim DestDir As String = lbldest.Text & "\" & txtNewDir.Text ' check to see if the one and only folder exists
+        Dim DestDir As String = lbldest.Text & Path.DirectorySeparatorChar & txtNewDir.Text ' check to see if the one and only folder exists
         If Directory.Exists(DestDir) Then
             ' Falls back to the destination root when the named subfolder does not exist yet.
-            Process.Start(DestDir) 'the start exe command opens it in explorer
+            Process.Start("explorer.exe", """" & DestDir & """") 'the start exe command opens it in explorer
         Else
-            Process.Start(lbldest.Text)
+            Process.Start("explorer.exe", """" & lbldest.Text & """")
         End If
     End Sub
 
     'view source folder
     Private Sub lnkViewSrc_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkViewSrc.LinkClicked
         If Directory.Exists(lblsrc.Text) Then
-            Process.Start(lblsrc.Text) 'the start exe command opens it in explorer
+            Process.Start("explorer.exe", """" & lblsrc.Text & """") 'the start exe command opens it in explorer
         Else
             lblStatus.Text = "Directory does not exist"
         End If

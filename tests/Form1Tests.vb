@@ -69,6 +69,21 @@ Public Class Form1Tests
             .Invoke(link, {New LinkLabelLinkClickedEventArgs(link.Links(0))})
     End Sub
 
+    ' Clicks a "View Files" link with a recording explorer.exe first on PATH, and returns the folder
+    ' that reached it.
+    Function Opened(ByVal link As LinkLabel) As String
+        Dim bin As String = Path.Combine(root, "bin")
+        Dim record As String = Path.Combine(root, "opened")
+        Directory.CreateDirectory(bin)
+        File.WriteAllText(Path.Combine(bin, "explorer.exe"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & record & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(bin, "explorer.exe")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", bin & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        File.Delete(record)
+        ClickLink(link)
+        Assert.True(WaitFor(Function() File.Exists(record) AndAlso File.ReadAllText(record).EndsWith(vbLf)))
+        Return File.ReadAllText(record).TrimEnd(vbLf)
+    End Function
+
     <Fact>
     Public Sub StartShowsSavedFoldersAndListsOnlyJpgFiles()
         Save(src, dest)
@@ -194,6 +209,26 @@ Public Class Form1Tests
         Assert.Equal({Path.Combine(src, "notes.txt")}, Directory.GetFiles(src))
         Assert.True(Directory.Exists(Path.Combine(src, "sub")))
         Assert.Empty(form.lstSrc.Items)
+    End Sub
+
+    <Fact>
+    Public Sub ViewSourceOpensTheSourceFolderWhenItExists()
+        Save(src, dest)
+        form.Show()
+        Assert.Equal(src, Opened(form.lnkViewSrc))
+        form.lblsrc.Text = Path.Combine(root, "missing")
+        ClickLink(form.lnkViewSrc)
+        Assert.Equal("Directory does not exist", form.lblStatus.Text)
+    End Sub
+
+    <Fact>
+    Public Sub ViewDestinationOpensTheNamedFolderElseTheDestination()
+        Save(src, dest)
+        form.Show()
+        form.txtNewDir.Text = "Trip"
+        Assert.Equal(dest, Opened(form.lnkViewDest))
+        Directory.CreateDirectory(Path.Combine(dest, "Trip"))
+        Assert.Equal(Path.Combine(dest, "Trip"), Opened(form.lnkViewDest))
     End Sub
 
     <Fact>
