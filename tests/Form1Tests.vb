@@ -74,10 +74,12 @@ Public Class Form1Tests
     Function Opened(ByVal link As LinkLabel) As String
         Dim bin As String = Path.Combine(root, "bin")
         Dim record As String = Path.Combine(root, "opened")
-        Directory.CreateDirectory(bin)
-        File.WriteAllText(Path.Combine(bin, "explorer.exe"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & record & vbLf)
-        Process.Start("chmod", "+x " & Path.Combine(bin, "explorer.exe")).WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", bin & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        If Not Directory.Exists(bin) Then
+            Directory.CreateDirectory(bin)
+            File.WriteAllText(Path.Combine(bin, "explorer.exe"), "#!/bin/sh" & vbLf & "echo ""$1"" > " & record & vbLf)
+            Process.Start("chmod", "+x " & Path.Combine(bin, "explorer.exe")).WaitForExit()
+            Environment.SetEnvironmentVariable("PATH", bin & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
+        End If
         File.Delete(record)
         ClickLink(link)
         Assert.True(WaitFor(Function() File.Exists(record) AndAlso File.ReadAllText(record).EndsWith(vbLf)))
@@ -108,8 +110,9 @@ Public Class Form1Tests
     Public Sub ChooseSourceShowsAndListsTheChosenFolder()
         form.Show()
         form.lblsrc.Text = src
-        Answer(DialogResult.OK)
+        Dim titles = Answer(DialogResult.OK)
         form.btnSelSrc.PerformClick()
+        Assert.Single(titles)
         Assert.Equal(src, form.lblsrc.Text)
         Assert.Equal(2, form.lstSrc.Items.Count)
     End Sub
@@ -122,8 +125,9 @@ Public Class Form1Tests
         form.Show()
         form.txtNewDir.Text = "Trip"
         form.lbldest.Text = dest
-        Answer(DialogResult.OK)
+        Dim titles = Answer(DialogResult.OK)
         form.btnSelDest.PerformClick()
+        Assert.Single(titles)
         Assert.Equal(dest, form.lbldest.Text)
         Assert.Equal({"x.jpg"}, Items(form.lstDest))
     End Sub
