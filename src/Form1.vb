@@ -74,7 +74,8 @@ Public Class Form1
     'start copying procedure
     Public Sub StartCopy()
         ' This runs on the thread startThread starts. The checks, the new folder and every change to
-        ' a control are handed to the form's own thread with Invoke; only the copying stays here.
+        ' a control are handed to the form's own thread with Invoke; only the copying stays here, and
+        ' it goes on if the window is closed meanwhile.
         Dim NewTar As String = Nothing
         Dim files() As String = Nothing
         Try
@@ -126,7 +127,7 @@ Public Class Form1
             'loops through each item in the direecory, copying each item
             For Each singleFile In files
                 Dim fname As String = System.IO.Path.GetFileName(singleFile)
-                Invoke(New MethodInvoker(Sub()
+                If IsHandleCreated Then Invoke(New MethodInvoker(Sub()
                     ' The bar advances before each copy, so it shows the file being copied.
                     ProgressBar1.Value += 1
                     lblStatus.Text = "copying " & fname 'show the user the current file
@@ -135,7 +136,7 @@ Public Class Form1
                 File.Copy(singleFile, newFileName)
                 filecount = filecount + 1 'add one to filecount var
             Next
-            Invoke(New MethodInvoker(Sub()
+            If IsHandleCreated Then Invoke(New MethodInvoker(Sub()
                 lblStatus.Text = "Copied " & filecount & " file(s)"
                 ' Show files on the top screen
                 ShowFiles(NewTar, lstDest, lblDestCount)
@@ -144,7 +145,7 @@ Public Class Form1
             ' Any failure ends here with a generic message; the new folder and the files copied so
             ' far are left in place, so running again with the same name stops at the exists
             ' check.
-            Invoke(New MethodInvoker(Sub() MessageBox.Show("Error", "Error", MessageBoxButtons.OK)))
+            If IsHandleCreated Then Invoke(New MethodInvoker(Sub() MessageBox.Show("Error", "Error", MessageBoxButtons.OK)))
         End Try
     End Sub
 

@@ -156,6 +156,13 @@ Public Class Form1Tests
         Assert.Equal(2, form.ProgressBar1.Value)
         Assert.Equal(2, form.lstDest.Items.Count)
         Assert.Equal("2 files", form.lblDestCount.Text)
+
+        ' The window is closed while the first file is copied: the rest are still copied.
+        Dim later As String = Path.Combine(dest, "Later")
+        form.txtNewDir.Text = "Later"
+        AddHandler form.lblStatus.TextChanged, Sub() If form.lblStatus.Text.StartsWith("copying") Then form.Close()
+        form.btnStartCopy.PerformClick()
+        Assert.True(WaitFor(Function() Directory.Exists(later) AndAlso Directory.GetFiles(later).Length = 2))
     End Sub
 
     <Fact>
