@@ -142,10 +142,13 @@ Public Class Form1
                 ShowFiles(NewTar, lstDest, lblDestCount)
             End Sub))
         Catch ex As Exception
-            ' Any failure ends here with a generic message; the new folder and the files copied so
+            ' Any failure ends here with its message; the new folder and the files copied so
             ' far are left in place, so running again with the same name stops at the exists
             ' check.
-            If IsHandleCreated Then Invoke(New MethodInvoker(Sub() MessageBox.Show("Error", "Error", MessageBoxButtons.OK)))
+            If IsHandleCreated Then Invoke(New MethodInvoker(Sub()
+                lblStatus.Text = ex.GetBaseException().Message
+                MessageBox.Show(ex.GetBaseException().Message, "Error", MessageBoxButtons.OK)
+            End Sub))
         End Try
     End Sub
 
