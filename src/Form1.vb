@@ -3,12 +3,11 @@ Imports System.IO
 
 Public Class Form1
 
-    Dim dt As DateTime = DateTime.Now
     ''' <summary>
     ''' Computed once when the form is created, so a session that runs past midnight still offers
     ''' the starting day's name.
     ''' </summary>
-    Dim newdate As String = dt.ToString("MMM_dd_yyyy")
+    Dim newdate As String = DateTime.Now.ToString("MMM_dd_yyyy")
     ''' <summary>
     ''' Only this pattern is listed, copied, counted and deleted.
     ''' </summary>
@@ -107,7 +106,7 @@ Public Class Form1
                 Else 'make new copy direcory
                     ' CreateDirectory also creates intermediate folders, so a name containing "\"
                     ' makes nested folders.
-                    Dim objDirInfo As DirectoryInfo = Directory.CreateDirectory(NewTar)
+                    Directory.CreateDirectory(NewTar)
                 End If
                 ' this strips all the picture files out of the direcory (only jpg right now)
                 files = Directory.GetFiles(srcFolder, filetypes)
@@ -156,8 +155,7 @@ Public Class Form1
     'get count for the progress bar
     Public Function ProgCount()
         Dim singleFile As String
-        Dim TheDirectory As String = lblsrc.Text 'get the direcotry
-        Dim files() As String = Directory.GetFiles(TheDirectory, filetypes)
+        Dim files() As String = Directory.GetFiles(lblsrc.Text, filetypes)
         Dim filecount As String = 0 'count num
         'loops through each item in the direecory
         For Each singleFile In files
@@ -170,27 +168,24 @@ Public Class Form1
     'shows the amount of files in a direcory
     Public Sub ShowFiles(ByVal chooseFolder As String, ByVal listbox As System.Windows.Forms.ListBox, ByVal LabelBox As System.Windows.Forms.Label)
         Dim curFile, fname As String
-        Dim TheDirectory As String = chooseFolder 'get the direcotry
-        Dim lst As System.Windows.Forms.ListBox = listbox
-        Dim lb As System.Windows.Forms.Label = LabelBox
         Try
             ' Both lists are guarded by the source label being longer than two characters, so a
             ' blank source also leaves the destination list empty.
-            If lblsrc.Text.Length > 2 AndAlso Directory.Exists(TheDirectory) Then
-                Dim files() As String = Directory.GetFiles(TheDirectory, filetypes)
+            If lblsrc.Text.Length > 2 AndAlso Directory.Exists(chooseFolder) Then
+                Dim files() As String = Directory.GetFiles(chooseFolder, filetypes)
                 Dim filecount As String = 0 'count num
                 For Each curFile In files 'loops through each item in the direecory
                     filecount = filecount + 1 'counts the files
                     fname = System.IO.Path.GetFileName(curFile) ' this takes most of the file name. used down below
                     ' Items are appended, so callers clear the list first.
-                    lst.Items.Add(fname)
+                    listbox.Items.Add(fname)
                     ' With no matching files the label keeps whatever the caller set.
-                    lb.Text = filecount & " files"
+                    LabelBox.Text = filecount & " files"
                 Next
             End If
         Catch
             ' On error the label is blanked, but items already added stay in the list.
-            lb.Text = ""
+            LabelBox.Text = ""
         End Try
     End Sub
 
@@ -233,7 +228,7 @@ Public Class Form1
         ' empty until that subfolder exists.
         Dim TheDir As String = lbldest.Text & "\" & txtNewDir.Text
         lblDestCount.Text = "" 'empty total count
-        ShowFiles((TheDir), lstDest, lblDestCount) 'Show files
+        ShowFiles(TheDir, lstDest, lblDestCount) 'Show files
     End Sub
 
     'refresh lists when button clicked
@@ -266,18 +261,16 @@ Public Class Form1
         ' Choosing No deletes nothing.
         Dim result As DialogResult = MessageBox.Show("Are you sure?", "Delete Confirmation", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If (result = DialogResult.Yes) Then
-            Dim curFile, fname As String
-            Dim TheDirectory As String = ChooseFolder 'get the direcotry
+            Dim curFile As String
             Try
                 If lblsrc.Text.Length > 2 Then
                     ' Only top-level files matching the pattern are deleted; subfolders and other
                     ' file types are untouched.
-                    Dim files() As String = Directory.GetFiles(TheDirectory, filetypes)
+                    Dim files() As String = Directory.GetFiles(ChooseFolder, filetypes)
                     Dim filecount As String = 0 'count num
                     'loops through each item in the direcery
                     For Each curFile In files
                         filecount = filecount + 1 'counts the files to be deleted
-                        fname = System.IO.Path.GetFileName(curFile) ' this takes most of the file name
                         ' A failed delete stops the loop; files already deleted stay deleted.
                         File.Delete(curFile) 'delete that file
                         lblStatus.Text = "Deleted " & filecount & " files" 'reports the amount
