@@ -29,7 +29,7 @@ Public Class Form1
         FolderBrowser.ShowDialog() 'show browse dialog
         ' The dialog result is not checked, so the label is set from SelectedPath whether the user
         ' confirms or cancels.
-        lblsrc.Text = FolderBrowser.SelectedPath.ToString 'echo selected path to the srcbox
+        lblsrc.Text = FolderBrowser.SelectedPath 'echo selected path to the srcbox
         RefreshLists()     'refresh lists
     End Sub
 
@@ -39,7 +39,7 @@ Public Class Form1
         FolderBrowserDest.Description = "Where will the files be copied to?" 'text in the flyout
         FolderBrowserDest.SelectedPath = lbldest.Text 'paht to start in
         FolderBrowserDest.ShowDialog()
-        lbldest.Text = FolderBrowserDest.SelectedPath.ToString
+        lbldest.Text = FolderBrowserDest.SelectedPath
         RefreshLists()    'refresh lists
     End Sub
 
