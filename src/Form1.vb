@@ -64,11 +64,11 @@ Public Class Form1
         BrowseforFolderDest()
     End Sub
 
-    Public Function startThread()
+    Public Sub startThread()
         ' Each click starts another thread, and nothing waits for it to finish.
         Dim tmpth As New System.Threading.Thread(AddressOf StartCopy)
         tmpth.Start()
-    End Function
+    End Sub
 
     'start copying procedure
     Public Sub StartCopy()
